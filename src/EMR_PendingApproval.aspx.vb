@@ -48,6 +48,7 @@ Partial Public Class EMR_PendingApproval
             objUser.CheckSession()
             LoadData()
         End If
+        DisableControls()
     End Sub
    
     Private Function LoadData() As Boolean
@@ -144,6 +145,6 @@ Partial Public Class EMR_PendingApproval
     End Sub
 
     Protected Sub btApprove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btApprove.Click
-
+        SaveFullApproval()
     End Sub
 End Class
