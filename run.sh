@@ -71,19 +71,23 @@ CONF
     echo $! > "$HOST/fastcgi.pid"
     setsid nginx -p "$HOST" -c "$HOST/nginx.conf" > /dev/null 2>&1 < /dev/null &
     for _ in $(seq 60); do
-        curl -s -o /dev/null -f "$APP_URL/Login.aspx" && break
+        if curl -s -o /dev/null -f "$APP_URL/Login.aspx"; then
+            echo "Sign in at $APP_URL/Login.aspx, then open $APP_URL/EMR/PendingApproval.aspx?DOCODE=<doctor code>"
+            return
+        fi
         sleep 1
     done
-    curl -s -o /dev/null -f "$APP_URL/Login.aspx" || { echo "the app did not start; see $HOST" >&2; exit 1; }
-    echo "Sign in at $APP_URL/Login.aspx, then open $APP_URL/EMR/PendingApproval.aspx?DOCODE=<doctor code>"
+    echo "the app did not start; see $HOST" >&2
+    exit 1
 }
 
 case "${1:-}" in
     start) install; build; start ;;
     stop) stop ;;
     test)
-        install; build; start
+        install; build
         trap stop EXIT
+        start
         dotnet build tests/Tests.vbproj -nologo
         mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" tests/bin/Tests.dll ;;
     *) echo "usage: $0 start|stop|test" >&2; exit 2 ;;
