@@ -52,7 +52,7 @@ Partial Public Class EMR_PendingApproval
     End Sub
    
     Private Function LoadData() As Boolean
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim MyBLL As New Cylaza.Mediware.CAS.Domain.ReferenceBLL
         ' Request.Item checks the query string, form, cookies and server variables, so DOCODE may
         ' come from any of them.
@@ -85,7 +85,7 @@ Partial Public Class EMR_PendingApproval
   
     Private Function SaveFullApproval() As Boolean
         Dim MyBLL As New PrescriptionBLL
-        Dim dtPresData As New DataTable
+        Dim dtPresData As DataTable
         Try
             ' Val treats empty or non-numeric text as 0, so CLng only sees a positive number;
             ' otherwise nothing loads and True is still returned.
@@ -110,14 +110,10 @@ Partial Public Class EMR_PendingApproval
             dt.Columns.Add("DO_CODE")
             dt.Columns.Add("SLNO")
             dt.Columns.Add("VAPPROVALREQ")
-            Dim lbl As New Label
+            Dim lbl As Label
             Dim lblDocCode As HtmlInputHidden
-            Dim vLoad As Boolean
-            Dim txt As New HtmlInputText
+            Dim txt As HtmlInputText
             Dim chkAppro As HtmlControls.HtmlInputCheckBox
-            lblDocCode = New HtmlInputHidden
-            chkAppro = New HtmlControls.HtmlInputCheckBox
-            vLoad = True
             Dim i As Integer
             For i = 0 To rptRequestDoctor.Items.Count - 1
                 lbl = CType(Me.rptRequestDoctor.Items(i).FindControl("lblDOCNAME"), Label)
